@@ -114,9 +114,8 @@ Public Class Form1
     Private Sub ToExcelBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToExcelBtn.Click
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
-                ' ".xls" is appended to whatever name the dialog returns, even one that already
-                ' ends in .xls.
-                GridControl1.ExportToExcel(SaveFileDialog1.FileName + ".xls")
+                ' ".xls" is appended unless the name the dialog returns already ends in .xls.
+                GridControl1.ExportToExcel(SaveFileDialog1.FileName + IIf(SaveFileDialog1.FileName.ToLower.EndsWith(".xls"), "", ".xls"))
                 MessageBox.Show("Export Complete", "", MessageBoxButtons.OK)
             Catch ex As Exception
                 MsgBox(ex.Message)
