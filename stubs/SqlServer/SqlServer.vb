@@ -220,7 +220,8 @@ Public Module SqlServer
         w.Write(CByte(&H81))
         w.Write(CUShort(names.Count))
         For i = 0 To names.Count - 1
-            Dim first = rows.Select(Function(row) row(i)).FirstOrDefault(Function(v) v IsNot DBNull.Value)
+            Dim column = i
+            Dim first = rows.Select(Function(row) row(column)).FirstOrDefault(Function(v) v IsNot DBNull.Value)
             types(i) = If(TypeOf first Is Long OrElse TypeOf first Is Integer, &H26, If(TypeOf first Is Double, &H6D, &HE7))
             w.Write(0UI) ' user type
             w.Write(CUShort(1)) ' nullable
