@@ -41,40 +41,45 @@ Public Class Form1
         ' Selects the branch database. RadioButton3 has no case of its own, so it falls to Else
         ' and uses the same catalog as RadioButton1.
         If RadioButton1.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                          "ce=db1.example;persist security info=False;initial catalog=AlviRex_EVDANO"
         ElseIf RadioButton2.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db2.example;persist security info=False;initial catalog=AlviRex_BLANKING"
         ElseIf RadioButton4.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db3.example;persist security info=False;initial catalog=AlviRex_NAVA"
         ElseIf RadioButton5.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db4.example;persist security info=False;initial catalog=AlviRex_BOI"
         ElseIf RadioButton6.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db5.example;persist security info=False;initial catalog=AlviRex_MAT_BOI"
         ElseIf RadioButton7.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db6.example;persist security info=False;initial catalog=AlviRex_AME"
         ElseIf RadioButton8.Checked = True Then
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db3.example;persist security info=False;initial catalog=AlviRex_NS"
         Else
-            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;user id=sa;password=YOUR_PASSWORD;data sour" & _
+            Sqlconn.ConnectionString = "workstation id=ws01.example;packet size=4096;data sour" & _
                         "ce=db1.example;persist security info=False;initial catalog=AlviRex_EVDANO"
         End If
+        ' The login is read from the DbUser and DbPassword settings of the program's .config file.
+        Sqlconn.ConnectionString &= ";user id=" & System.Configuration.ConfigurationManager.AppSettings("DbUser") & _
+                        ";password=" & System.Configuration.ConfigurationManager.AppSettings("DbPassword")
         StatusLbl.Text = "Please Wait..."
         Me.Refresh()
         If Str2DBDate(BDateTbx.Text) = "" Then
             MsgBox("From Date - cannot be blank")
             BDateTbx.Focus()
+            StatusLbl.Text = ""
             Exit Sub
         End If
         If Str2DBDate(EDateTbx.Text) = "" Then
             MsgBox("To Date - cannot be blank")
             EDateTbx.Focus()
+            StatusLbl.Text = ""
             Exit Sub
         End If
         Try

@@ -112,6 +112,10 @@ Public Class FormTests
             Assert.Equal({catalogs(i)}, Shown(form, "PACK_NO"))
         Next
         form.Close()
+        ' The login's password is a setting, not a string inside the program (UTF-16, as .NET keeps strings).
+        Dim latin1 = Text.Encoding.GetEncoding("iso-8859-1")
+        Dim password = Configuration.ConfigurationManager.AppSettings("DbPassword")
+        Assert.DoesNotContain(latin1.GetString(Text.Encoding.Unicode.GetBytes(password)), latin1.GetString(File.ReadAllBytes(GetType(Form1).Assembly.Location)))
     End Sub
 
     <Fact>
