@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports System.iO
+Imports System.IO
 Public Class Form1
 
     Public Sub New()
